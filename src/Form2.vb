@@ -1,0 +1,77 @@
+Public Class Form2
+
+    Private Sub Form2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If My.Settings.FirstStart Then
+            My.Settings.Reset()
+
+            ' Half the free memory in megabytes, e.g. 8192 MB free gives 4096.
+            Dim MemData As Integer = My.Computer.Info.AvailablePhysicalMemory / 1024 / 1024 / 2
+            If Not MemData <= 1024 Then
+                ' Rounds to whole gigabytes, so 3000 becomes 3.
+                MemData /= 1024
+                My.Settings.RAM = MemData & "G"
+            Else
+                My.Settings.RAM = MemData & "M"
+            End If
+
+            My.Settings.ServerFilePath = Nothing
+            My.Settings.Save()
+        End If
+
+        ' RAM is stored as a number followed by one unit letter, M or G.
+        ComboBox1.Text = My.Settings.RAM.Substring(My.Settings.RAM.Length - 1)
+        TextBox2.Text = My.Settings.RAM.Substring(0, My.Settings.RAM.Length - 1)
+        CheckBox1.Checked = My.Settings.MinToTray
+
+        If My.Settings.ServerFilePath Is Nothing Then
+            TextBox1.Text = "(valitse tiedosto painamalla ""Selaa..."")"
+            Button2.Enabled = False
+        Else
+            Dim path As String = My.Settings.ServerFilePath
+            If Not path.Length < TextBox1.MaxLength Then
+                ' With MaxLength 45 this keeps 18 leading and 22 trailing characters around "...",
+                ' 43 in all.
+                path = path.Substring(0, TextBox1.MaxLength / 2 - 5).ToString & "..." & path.Substring(path.Length - TextBox1.MaxLength / 2).ToString
+            End If
+
+            TextBox1.Text = path
+        End If
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        OpenFileDialog1.InitialDirectory = Application.StartupPath
+        OpenFileDialog1.ShowDialog()
+    End Sub
+
+    Private Sub OpenFileDialog1_FileOk(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog1.FileOk
+        Dim text As String = OpenFileDialog1.FileName
+        If Not text.Length < TextBox1.MaxLength Then
+            text = text.Substring(0, TextBox1.MaxLength / 2 - 5).ToString & "..." & text.Substring(text.Length - TextBox1.MaxLength / 2).ToString
+        End If
+
+        Button2.Enabled = True
+        TextBox1.Text = text
+
+        OpenFileDialog1.Dispose()
+    End Sub
+
+    Private Sub Form2_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        If My.Settings.FirstStart Then
+            ' Closing before OK has ever saved closes Form1 as well.
+            Form1.Close()
+        End If
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        If Not OpenFileDialog1.FileName = "" Then
+            My.Settings.ServerFilePath = OpenFileDialog1.FileName
+        End If
+
+        My.Settings.RAM = TextBox2.Text & ComboBox1.SelectedItem
+        My.Settings.MinToTray = CheckBox1.Checked
+        ' Must be cleared before Close, or FormClosing would also close Form1.
+        My.Settings.FirstStart = False
+        My.Settings.Save()
+        Me.Close()
+    End Sub
+End Class
