@@ -1,0 +1,42 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Windows Forms under Mono wants one UI thread, so no test runs in parallel, and every wait pumps
+''' the messages that the forms' timers and Invoke calls need.
+''' </summary>
+Module Helpers
+    Public ReadOnly StubJar As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "build", "server.jar"))
+
+    ''' <summary>The settings of a user who has passed the first start.</summary>
+    Sub SaveSettings(serverFilePath As String, Optional minToTray As Boolean = False)
+        With Global.Minecraft_Server.My.MySettings.Default
+            .FirstStart = False
+            .ServerFilePath = serverFilePath
+            .RAM = "64M"
+            .MinToTray = minToTray
+            .Save()
+        End With
+    End Sub
+
+    Function WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 20) As Boolean
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(seconds)
+        While Not condition()
+            If DateTime.Now > deadline Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+        Return True
+    End Function
+
+    ''' <summary>The main form as the program creates it: the default instance from My.Forms.</summary>
+    Function OpenMainForm() As Global.Minecraft_Server.Form1
+        Dim form As Global.Minecraft_Server.Form1 = Global.Minecraft_Server.My.MyProject.Forms.Form1
+        form.Show()
+        Return form
+    End Function
+
+    Sub CloseMainForm(form As Global.Minecraft_Server.Form1)
+        form.Close()
+        WaitFor(Function() form.IsDisposed)
+    End Sub
+End Module
