@@ -182,6 +182,7 @@ Public Class Form1
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Write = TextBox1.Text
         TextBox1.Text = ""
+        TextBox1.Select()
     End Sub
 
 
@@ -191,12 +192,12 @@ Public Class Form1
             Try
                 Dim d As New [Delegate](AddressOf AppendOutputText)
                 ' Invoke the delegate on the main thread
-                Me.Invoke(d, New Object() {Text})
+                RichTextBox1.Invoke(d, New Object() {Text})
             Catch ex As Exception
             End Try
         Else
             Try
-                RichTextBox1.AppendText(Text & vbCrLf)
+                RichTextBox1.AppendText(Text & vbLf)
                 ' The checks run in this order, case-insensitively. Lines from this console,
                 ' marked "[console", are tested before the general "info" test, so they get white
                 ' instead of green. A server line holding both "info" and "warn" ends up green.
@@ -247,12 +248,12 @@ Public Class Form1
             Try
                 Dim d As New [Delegate](AddressOf AppendErrorText)
                 ' Invoke the delegate on the main thread
-                Me.Invoke(d, New Object() {Text})
+                RichTextBox1.Invoke(d, New Object() {Text})
             Catch
             End Try
         Else
             Try
-                RichTextBox1.AppendText(Text & vbCrLf)
+                RichTextBox1.AppendText(Text & vbLf)
                 RichTextBox1.SelectionStart = RichTextBox1.Text.Length - Text.Length - 1
                 RichTextBox1.SelectionLength = Text.Length
                 RichTextBox1.SelectionColor = Color.Red
