@@ -19,7 +19,7 @@ public class Server {
     }
 
     public static void main(String[] args) throws Exception {
-        log(System.out, "INFO", "Starting minecraft server (stand-in)");
+        log(System.out, "INFO", "Starting minecraft server (stand-in), arguments: " + String.join(" ", args));
         String heap = "?";
         for (String arg : ManagementFactory.getRuntimeMXBean().getInputArguments()) {
             if (arg.startsWith("-Xmx")) {

@@ -35,6 +35,27 @@ Module Helpers
         Return form
     End Function
 
+    Function OpenMainFormWithServer() As Global.Minecraft_Server.Form1
+        SaveSettings(StubJar)
+        Dim form = OpenMainForm()
+        Assert.True(WaitFor(Function() form.RichTextBox1.Text.Contains("Done!")), form.RichTextBox1.Text)
+        Return form
+    End Function
+
+    ''' <summary>Types a command below the console and presses Enter, which clicks Button1.</summary>
+    Sub Send(form As Global.Minecraft_Server.Form1, command As String)
+        form.TextBox1.Text = command
+        GetType(Control).GetMethod("ProcessDialogKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form.TextBox1, {Keys.Enter})
+    End Sub
+
+    ''' <summary>The colour of the first character of the line that holds the text.</summary>
+    Function LineColor(box As RichTextBox, text As String) As Drawing.Color
+        Dim at As Integer = box.Text.IndexOf(text)
+        Assert.True(at >= 0, text)
+        box.Select(box.Text.LastIndexOf(vbLf, at) + 1, 1)
+        Return box.SelectionColor
+    End Function
+
     Sub CloseMainForm(form As Global.Minecraft_Server.Form1)
         form.Close()
         WaitFor(Function() form.IsDisposed)
