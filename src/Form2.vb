@@ -31,7 +31,7 @@ Public Class Form2
             If Not path.Length < TextBox1.MaxLength Then
                 ' With MaxLength 45 this keeps 18 leading and 22 trailing characters around "...",
                 ' 43 in all.
-                path = path.Substring(0, TextBox1.MaxLength / 2 - 5).ToString & "..." & path.Substring(path.Length - TextBox1.MaxLength / 2).ToString
+                path = path.Substring(0, TextBox1.MaxLength / 2 - 5).ToString & "..." & path.Substring(path.Length - TextBox1.MaxLength \ 2).ToString
             End If
 
             TextBox1.Text = path
@@ -46,7 +46,7 @@ Public Class Form2
     Private Sub OpenFileDialog1_FileOk(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog1.FileOk
         Dim text As String = OpenFileDialog1.FileName
         If Not text.Length < TextBox1.MaxLength Then
-            text = text.Substring(0, TextBox1.MaxLength / 2 - 5).ToString & "..." & text.Substring(text.Length - TextBox1.MaxLength / 2).ToString
+            text = text.Substring(0, TextBox1.MaxLength / 2 - 5).ToString & "..." & text.Substring(text.Length - TextBox1.MaxLength \ 2).ToString
         End If
 
         Button2.Enabled = True
@@ -57,8 +57,9 @@ Public Class Form2
 
     Private Sub Form2_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         If My.Settings.FirstStart Then
-            ' Closing before OK has ever saved closes Form1 as well.
-            Form1.Close()
+            ' Closing before OK has ever saved closes Form1 as well, once this dialog has gone: Mono
+            ' ignores a close sent to another form while a modal dialog is up.
+            Form1.BeginInvoke(New MethodInvoker(AddressOf Form1.Close))
         End If
     End Sub
 
