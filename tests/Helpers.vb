@@ -35,8 +35,8 @@ Module Helpers
         Return form
     End Function
 
-    Function OpenMainFormWithServer() As Global.Minecraft_Server.Form1
-        SaveSettings(StubJar)
+    Function OpenMainFormWithServer(Optional jar As String = Nothing) As Global.Minecraft_Server.Form1
+        SaveSettings(If(jar, StubJar))
         Dim form = OpenMainForm()
         Assert.True(WaitFor(Function() form.RichTextBox1.Text.Contains("Done!")), form.RichTextBox1.Text)
         Return form
@@ -55,6 +55,31 @@ Module Helpers
         box.Select(box.Text.LastIndexOf(vbLf, at) + 1, 1)
         Return box.SelectionColor
     End Function
+
+    ''' <summary>Button2 and the icons act on their mouse events, as a click gives them.</summary>
+    Sub Press(control As Control)
+        Dim args As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+        For Each name In {"OnMouseDown", "OnMouseUp"}
+            GetType(Control).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, {args})
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Acts on a dialog of the given type from a timer once it shows, as a user acts on a modal
+    ''' dialog while the call that opened it waits.
+    ''' </summary>
+    Sub WhenShown(Of T As Form)(action As Action(Of T))
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                If dialog IsNot Nothing Then
+                    timer.Dispose()
+                    action(dialog)
+                End If
+            End Sub
+        timer.Start()
+    End Sub
 
     Sub CloseMainForm(form As Global.Minecraft_Server.Form1)
         form.Close()

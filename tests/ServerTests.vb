@@ -6,14 +6,6 @@ Public Class ServerTests
         Return form.RichTextBox1.Text
     End Function
 
-    ''' <summary>Button2 acts on its mouse events, as a click gives them.</summary>
-    Private Shared Sub Press(button As Control)
-        Dim args As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
-        For Each name In {"OnMouseDown", "OnMouseUp"}
-            GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {args})
-        Next
-    End Sub
-
     ''' <summary>The images that Timer2 puts on Button2 for a running and a stopped server.</summary>
     Private Shared Function Image(form As Global.Minecraft_Server.Form1, field As String) As Object
         Return GetType(Global.Minecraft_Server.Form1).GetField(field, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
