@@ -1,6 +1,3 @@
-Imports System.Drawing
-Imports System.Reflection
-
 Public Class ServerTests
     Private Shared Function Log(form As Global.Minecraft_Server.Form1) As String
         Return form.RichTextBox1.Text

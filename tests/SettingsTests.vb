@@ -1,6 +1,3 @@
-Imports System.ComponentModel
-Imports Minecraft_Server
-
 Public Class SettingsTests
     Private Shared ReadOnly Settings As Global.Minecraft_Server.My.MySettings = Global.Minecraft_Server.My.MySettings.Default
 
