@@ -45,7 +45,7 @@ Module Helpers
     ''' <summary>Types a command below the console and presses Enter, which clicks Button1.</summary>
     Sub Send(form As Global.Minecraft_Server.Form1, command As String)
         form.TextBox1.Text = command
-        GetType(Control).GetMethod("ProcessDialogKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form.TextBox1, {Keys.Enter})
+        CallProtected(GetType(Control), form.TextBox1, "ProcessDialogKey", Keys.Enter)
     End Sub
 
     ''' <summary>The colour of the first character of the line that holds the text.</summary>
@@ -56,11 +56,16 @@ Module Helpers
         Return box.SelectionColor
     End Function
 
+    ''' <summary>Calls a protected method, the way the framework calls it on an input event.</summary>
+    Sub CallProtected(declaringType As Type, target As Object, method As String, argument As Object)
+        declaringType.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {argument})
+    End Sub
+
     ''' <summary>Button2 and the icons act on their mouse events, as a click gives them.</summary>
     Sub Press(control As Control)
         Dim args As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
         For Each name In {"OnMouseDown", "OnMouseUp"}
-            GetType(Control).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, {args})
+            CallProtected(GetType(Control), control, name, args)
         Next
     End Sub
 

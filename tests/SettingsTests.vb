@@ -4,7 +4,7 @@ Public Class SettingsTests
     ''' <summary>A choice in the file dialog ends in its FileOk event.</summary>
     Private Shared Sub ChooseFile(dialog As Form2, path As String)
         dialog.OpenFileDialog1.FileName = path
-        GetType(FileDialog).GetMethod("OnFileOk", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dialog.OpenFileDialog1, {New CancelEventArgs()})
+        CallProtected(GetType(FileDialog), dialog.OpenFileDialog1, "OnFileOk", New CancelEventArgs())
     End Sub
 
     <Fact>
