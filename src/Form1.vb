@@ -128,7 +128,7 @@ Public Class Form1
     Private WriteOnly Property Write As String
         Set(value As String)
             Try
-                If Not ServerProcess.HasExited Then
+                If Not ServerExited() Then
                     ' "start" while the server runs is refused here and never reaches the server.
                     ' Every other command is written to its input.
                     If value.ToLower = "stop" Then
@@ -152,6 +152,7 @@ Public Class Form1
                         AppendOutputText("[" & DateTime.Now.ToString("HH:mm:ss") & "] [Console thread/INFO]: Käynnistetään palvelinta...")
                         ' Each restart uses a fresh Process. Assigning to the WithEvents field
                         ' moves the output handlers onto the new instance.
+                        ServerProcess.Dispose()
                         ServerProcess = New Process
                         startServer()
                     Else
@@ -165,6 +166,18 @@ Public Class Form1
             End Try
         End Set
     End Property
+
+    ''' <summary>
+    ''' A process that was never started, because the jar was missing at load or java failed to
+    ''' launch, has no state to ask and counts as exited, so that "start" can start it.
+    ''' </summary>
+    Private Function ServerExited() As Boolean
+        Try
+            Return ServerProcess.HasExited
+        Catch ex As InvalidOperationException
+            Return True
+        End Try
+    End Function
 
     Private Sub MyProcess_ErrorDataReceived(sender As Object, e As DataReceivedEventArgs) Handles ServerProcess.ErrorDataReceived
         ' Nothing marks the end of the stream, so there is nothing to display.
@@ -344,7 +357,7 @@ Public Class Form1
         Button2.Height += 5
         Button2.Location = New Point(Button2.Location.X - 2, Button2.Location.Y - 2)
         Try
-            If ServerProcess.HasExited Then
+            If ServerExited() Then
                 Write = "start"
             Else
                 Write = "stop"

@@ -77,6 +77,23 @@ Public Class ServerTests
     End Sub
 
     <Fact>
+    Sub ServerMissingAtLoadStartsFromThePlayButtonOnceTheJarIsThere()
+        Dim jar As String = IO.Path.Combine(IO.Path.GetTempPath(), "minecraft-server-tests", "later", "server.jar")
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(jar))
+        IO.File.Delete(jar)
+        SaveSettings(jar)
+        Dim form = OpenMainForm()
+        Try
+            Assert.Contains("ei löytynyt", Log(form))
+            IO.File.Copy(StubJar, jar)
+            Press(form.Button2)
+            Assert.True(WaitFor(Function() Log(form).Contains("Done!")), Log(form))
+        Finally
+            CloseMainForm(form)
+        End Try
+    End Sub
+
+    <Fact>
     Sub ServerThatExitsWithoutStopIsStartedAgain()
         Dim form = OpenMainFormWithServer()
         Try
