@@ -68,7 +68,16 @@ Public Class Form2
             My.Settings.ServerFilePath = OpenFileDialog1.FileName
         End If
 
-        My.Settings.RAM = TextBox2.Text & ComboBox1.SelectedItem
+        ' Form1 reads RAM as a whole number and one unit letter, so OK waits for both. A unit typed
+        ' into the box selects no item, so its text is saved.
+        If Not Integer.TryParse(TextBox2.Text, Nothing) Then
+            TextBox2.Select()
+            Exit Sub
+        ElseIf Not ComboBox1.Items.Contains(ComboBox1.Text) Then
+            ComboBox1.Select()
+            Exit Sub
+        End If
+        My.Settings.RAM = TextBox2.Text & ComboBox1.Text
         My.Settings.MinToTray = CheckBox1.Checked
         ' Must be cleared before Close, or FormClosing would also close Form1.
         My.Settings.FirstStart = False

@@ -52,19 +52,23 @@ Public Class SettingsTests
         IO.Directory.CreateDirectory(folder)
         Dim jar As String = IO.Path.Combine(folder, If(IO.Path.Combine(folder, "server.jar").Length Mod 2 = 1, "server.jar", "server1.jar"))
         IO.File.Copy(StubJar, jar, True)
-        Dim shown As String = Nothing, ram As String = Nothing
+        Dim shown As String = Nothing, ram As String = Nothing, openWithoutSize As Boolean
         Dim form = OpenMainFormWithServer(jar)
         Try
             WhenShown(Of Form2)(
                 Sub(dialog)
                     shown = dialog.TextBox1.Text
                     ram = dialog.TextBox2.Text & dialog.ComboBox1.Text
+                    dialog.TextBox2.Text = ""
+                    dialog.Button2.PerformClick()
+                    openWithoutSize = dialog.Visible
                     dialog.TextBox2.Text = "128"
                     dialog.Button2.PerformClick()
                 End Sub)
             Press(form.PictureBox1)
             Assert.Equal(jar.Substring(0, 18) & "..." & jar.Substring(jar.Length - 22), shown)
             Assert.Equal("64M", ram)
+            Assert.True(openWithoutSize)
             Send(form, "stop")
             Assert.True(WaitFor(Function() form.RichTextBox1.Text.Contains("Stopping the server")))
             Send(form, "start")
