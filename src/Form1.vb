@@ -179,14 +179,14 @@ Public Class Form1
         End Try
     End Function
 
-    Private Sub MyProcess_ErrorDataReceived(sender As Object, e As DataReceivedEventArgs) Handles ServerProcess.ErrorDataReceived
+    Private Sub ServerProcess_ErrorDataReceived(sender As Object, e As DataReceivedEventArgs) Handles ServerProcess.ErrorDataReceived
         ' Nothing marks the end of the stream, so there is nothing to display.
         If Not e.Data Is Nothing Then
             AppendErrorText(e.Data)
         End If
     End Sub
 
-    Private Sub MyProcess_OutputDataReceived(sender As Object, e As DataReceivedEventArgs) Handles ServerProcess.OutputDataReceived
+    Private Sub ServerProcess_OutputDataReceived(sender As Object, e As DataReceivedEventArgs) Handles ServerProcess.OutputDataReceived
         If Not e.Data Is Nothing Then
             AppendOutputText(e.Data)
         End If
@@ -199,11 +199,11 @@ Public Class Form1
     End Sub
 
 
-    Private Delegate Sub [Delegate](ByVal text As String)
+    Private Delegate Sub AppendTextCallback(ByVal text As String)
     Private Sub AppendOutputText(Text As String)
         If RichTextBox1.InvokeRequired Then
             Try
-                Dim d As New [Delegate](AddressOf AppendOutputText)
+                Dim d As New AppendTextCallback(AddressOf AppendOutputText)
                 ' Invoke the delegate on the main thread
                 RichTextBox1.Invoke(d, New Object() {Text})
             Catch ex As Exception
@@ -259,7 +259,7 @@ Public Class Form1
     Private Sub AppendErrorText(Text As String)
         If RichTextBox1.InvokeRequired Then
             Try
-                Dim d As New [Delegate](AddressOf AppendErrorText)
+                Dim d As New AppendTextCallback(AddressOf AppendErrorText)
                 ' Invoke the delegate on the main thread
                 RichTextBox1.Invoke(d, New Object() {Text})
             Catch
