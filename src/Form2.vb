@@ -6,7 +6,7 @@ Public Class Form2
 
             ' Half the free memory in megabytes, e.g. 8192 MB free gives 4096.
             Dim MemData As Integer = My.Computer.Info.AvailablePhysicalMemory / 1024 / 1024 / 2
-            If Not MemData <= 1024 Then
+            If MemData > 1024 Then
                 ' Rounds to whole gigabytes, so 3000 becomes 3.
                 MemData /= 1024
                 My.Settings.RAM = MemData & "G"
@@ -28,10 +28,10 @@ Public Class Form2
             Button2.Enabled = False
         Else
             Dim path As String = My.Settings.ServerFilePath
-            If Not path.Length < TextBox1.MaxLength Then
+            If path.Length >= TextBox1.MaxLength Then
                 ' With MaxLength 45 this keeps 18 leading and 22 trailing characters around "...",
                 ' 43 in all.
-                path = path.Substring(0, TextBox1.MaxLength / 2 - 5).ToString & "..." & path.Substring(path.Length - TextBox1.MaxLength \ 2).ToString
+                path = path.Substring(0, TextBox1.MaxLength / 2 - 5) & "..." & path.Substring(path.Length - TextBox1.MaxLength \ 2)
             End If
 
             TextBox1.Text = path
@@ -44,13 +44,13 @@ Public Class Form2
     End Sub
 
     Private Sub OpenFileDialog1_FileOk(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog1.FileOk
-        Dim text As String = OpenFileDialog1.FileName
-        If Not text.Length < TextBox1.MaxLength Then
-            text = text.Substring(0, TextBox1.MaxLength / 2 - 5).ToString & "..." & text.Substring(text.Length - TextBox1.MaxLength \ 2).ToString
+        Dim path As String = OpenFileDialog1.FileName
+        If path.Length >= TextBox1.MaxLength Then
+            path = path.Substring(0, TextBox1.MaxLength / 2 - 5) & "..." & path.Substring(path.Length - TextBox1.MaxLength \ 2)
         End If
 
         Button2.Enabled = True
-        TextBox1.Text = text
+        TextBox1.Text = path
 
         OpenFileDialog1.Dispose()
     End Sub
